@@ -1,0 +1,43 @@
+Public Class QsoRecordTests
+
+    <Fact>
+    Public Sub DateGetsTheCentury()
+        Dim qso As New QsoRecord
+        qso.Date = "920307"
+        Assert.Equal("19920307", qso.Date)
+        qso.Date = "070101"
+        Assert.Equal("20070101", qso.Date)
+    End Sub
+
+    <Fact>
+    Public Sub BandTurnsMegahertzIntoAdifBand()
+        Dim qso As New QsoRecord
+        qso.Band = "14"
+        Assert.Equal("20M", qso.Band)
+        qso.Band = "3.5"
+        Assert.Equal("80M", qso.Band)
+        Dim unknown As New QsoRecord
+        unknown.Band = "99"
+        Assert.Null(unknown.Band)
+    End Sub
+
+    <Fact>
+    Public Sub QslStatusMapsBothWays()
+        For Each e In {(0, "N", "N"), (1, "Y", "R"), (2, "N", "Y"), (4, "I", "I")}
+            Dim qso As New QsoRecord
+            qso.QslStatus = e.Item1
+            Assert.Equal(e.Item2, qso.QSL_SENT)
+            Assert.Equal(e.Item3, qso.QslReceived)
+        Next
+        Dim unknown As New QsoRecord
+        unknown.QslStatus = 9
+        Assert.Null(unknown.QSL_SENT)
+        Assert.Null(unknown.QslReceived)
+
+        Dim both As New QsoRecord
+        both.QSL_SENT = "Y"
+        both.QslReceived = "Y"
+        Assert.Equal(3, both.QslStatus)
+    End Sub
+
+End Class
