@@ -103,10 +103,10 @@ Public Class QsoRecord
                 Case 0
                     _qslSent = "N"
                     _qslRcvd = "N"
-                Case 1
+                Case 2
                     _qslSent = "Y"
                     _qslRcvd = "R"
-                Case 2
+                Case 1
                     _qslSent = "N"
                     _qslRcvd = "Y"
                 Case 3, 5, 6

@@ -23,11 +23,12 @@ Public Class QsoRecordTests
 
     <Fact>
     Public Sub QslStatusMapsBothWays()
-        For Each e In {(0, "N", "N"), (1, "Y", "R"), (2, "N", "Y"), (4, "I", "I")}
+        For Each e In {(0, "N", "N"), (1, "N", "Y"), (2, "Y", "R"), (4, "I", "I")}
             Dim qso As New QsoRecord
             qso.QslStatus = e.Item1
             Assert.Equal(e.Item2, qso.QSL_SENT)
             Assert.Equal(e.Item3, qso.QslReceived)
+            If e.Item1 < 4 Then Assert.Equal(e.Item1, qso.QslStatus)
         Next
         Dim unknown As New QsoRecord
         unknown.QslStatus = 9
