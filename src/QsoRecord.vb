@@ -1,7 +1,7 @@
 Public Class QsoRecord
     Public TimeOfContact As String       '170250
-    Public Kutsu As String
-    Public Arst As String       '59
+    Public Callsign As String
+    Public ReportReceived As String       '59
     Public ReportSent As String       '59
     Public Mode As String       'SSB
     Public Extension As String        'O
