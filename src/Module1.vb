@@ -28,7 +28,7 @@ Module Module1
             adif.Append(Field("MODE", qso.Mode))
             adif.Append(Field("RST_SENT", qso.ReportSent))
             adif.Append(Field("RST_RCVD", qso.ReportReceived))
-            adif.Append(Field("QSL_SENT", qso.QSL_SENT))
+            adif.Append(Field("QSL_SENT", qso.QslSent))
             adif.Append(Field("QSL_RCVD", qso.QslReceived))
             adif.Append("<EOR>" & vbCrLf)
         Next

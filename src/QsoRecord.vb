@@ -5,19 +5,19 @@ Public Class QsoRecord
     Public ReportSent As String       '59
     Public Mode As String       'SSB
     Public Extension As String        'O
-    Private _pvm As String      '19920307
+    Private _date As String      '19920307
 
     Public Property [Date]() As String
         Get
-            Return _pvm
+            Return _date
         End Get
 
         Set(ByVal value As String)
             Dim x As String = value.Substring(0, 2) 
             If Integer.Parse(x) < 25 Then
-                _pvm = "20" + value
+                _date = "20" + value
             Else
-                _pvm = "19" + value
+                _date = "19" + value
             End If
         End Set
     End Property
@@ -60,7 +60,7 @@ Public Class QsoRecord
 
     Private _qslSent As String
 
-    Property QSL_SENT() As String       'Y, N, I
+    Property QslSent() As String       'Y, N, I
         Get
             Return _qslSent
         End Get

@@ -26,17 +26,17 @@ Public Class QsoRecordTests
         For Each e In {(0, "N", "N"), (1, "N", "Y"), (2, "Y", "R"), (4, "I", "I")}
             Dim qso As New QsoRecord
             qso.QslStatus = e.Item1
-            Assert.Equal(e.Item2, qso.QSL_SENT)
+            Assert.Equal(e.Item2, qso.QslSent)
             Assert.Equal(e.Item3, qso.QslReceived)
             If e.Item1 < 4 Then Assert.Equal(e.Item1, qso.QslStatus)
         Next
         Dim unknown As New QsoRecord
         unknown.QslStatus = 9
-        Assert.Null(unknown.QSL_SENT)
+        Assert.Null(unknown.QslSent)
         Assert.Null(unknown.QslReceived)
 
         Dim both As New QsoRecord
-        both.QSL_SENT = "Y"
+        both.QslSent = "Y"
         both.QslReceived = "Y"
         Assert.Equal(3, both.QslStatus)
     End Sub
