@@ -13,8 +13,7 @@ Public Class QsoRecord
         End Get
 
         Set(ByVal value As String)
-            Dim x As String = value.Substring(0, 2) 
-            If Integer.Parse(x) < 25 Then
+            If Integer.Parse(value.Substring(0, 2)) < 25 Then
                 _date = "20" + value
             Else
                 _date = "19" + value
